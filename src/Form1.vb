@@ -458,7 +458,7 @@ Public Class Form1
         If my4 > 670 Then my4 = 670
 
         PictureBox4.Location = New Point(mx4 - 270, my4 - 100)
-        If mx4 <> Cursor.Position.X Or my4 <> Cursor.Position.Y Then Cursor.Position = New Point(mx4, my4)
+        If New Point(mx4, my4) <> Cursor.Position Then Cursor.Position = New Point(mx4, my4)
 
     End Sub
 
@@ -535,7 +535,7 @@ Public Class Form1
         If my5 < 50 Then my5 = 50
         If my5 > 670 Then my5 = 670
         PictureBox5.Location = New Point(mx5 - 270, my5 - 100)
-        If mx5 <> Cursor.Position.X Or my5 <> Cursor.Position.Y Then Cursor.Position = New Point(mx5, my5)
+        If New Point(mx5, my5) <> Cursor.Position Then Cursor.Position = New Point(mx5, my5)
 
     End Sub
 
@@ -612,7 +612,7 @@ Public Class Form1
         If my3 < 50 Then my3 = 50
         If my3 > 670 Then my3 = 670
         PictureBox3.Location = New Point(mx3 - 270, my3 - 100)
-        If mx3 <> Cursor.Position.X Or my3 <> Cursor.Position.Y Then Cursor.Position = New Point(mx3, my3)
+        If New Point(mx3, my3) <> Cursor.Position Then Cursor.Position = New Point(mx3, my3)
 
 
     End Sub

@@ -41,9 +41,10 @@ Public Class Form1Tests
     ''' <summary>Presses on slot 3, 4 or 5, pins its shape, moves its box to (x, y) on the board and releases it.</summary>
     Private Shared Sub Drop(f As Form1, slot As Integer, shape As Integer, x As Integer, y As Integer)
         SetField(f, "pic" & slot & "no", shape)
-        Mouse(Ctl(f, "PictureBox" & slot), "Down")
-        Ctl(f, "PictureBox" & slot).Location = New Point(x, y)
-        Mouse(Ctl(f, "PictureBox" & slot), "Up")
+        Dim box As Control = Ctl(f, "PictureBox" & slot)
+        Mouse(box, "Down")
+        box.Location = New Point(x, y)
+        Mouse(box, "Up")
     End Sub
 
     ''' <summary>The filled cells of brickwall as "x,y" pairs.</summary>
