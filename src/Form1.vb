@@ -61,14 +61,18 @@ Public Class Form1
 
     ''' <summary>
     ''' Fills the shape tables that every drop and the game-over check read, and shows the empty
-    ''' board image.
+    ''' board image. This runs on the first paint only, as a later repaint would wipe the game.
     ''' </summary>
     Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+        If bmp6 IsNot Nothing Then Exit Sub
         PictureBox1.Location = New Point(220, 30)
         Dim mg As Graphics = PictureBox1.CreateGraphics()
+        mg.Dispose()
 
         bmp6 = New Bitmap(606, 606)
         Dim memg As Graphics = Graphics.FromImage(bmp6)
+        memg.Dispose()
+        bmp6.Dispose()
         bmp1 = My.Resources.brick101
         bmp7 = My.Resources.brickrow10
         bmp8 = My.Resources.brickcol10
@@ -359,6 +363,12 @@ Public Class Form1
             PictureBox4.Location = New Point(x4, y4)
             PictureBox5.Location = New Point(x5, y5)
             PictureBox3.Location = New Point(x3, y3)
+            gameover()
+            If gover = True Then
+                TextBox2.Text = "Game Over  !!!!!!"
+                If score > hscore Then hscore = score
+                TextBox3.Text = "High score = " & hscore
+            End If
 
         End If
 
@@ -424,6 +434,7 @@ Public Class Form1
         Else
             PictureBox4.Location = New Point(630, 0)
         End If
+        memg.Dispose()
 
     End Sub
     Private Sub Form4_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseDown
@@ -447,18 +458,19 @@ Public Class Form1
         ' md4 is True only between MouseDown and MouseUp on this box, so plain hovering does not
         ' move it.
         If md4 = False Then Return
-        mx4 = Cursor.Position.X
-        my4 = Cursor.Position.Y
+        mx4 = PictureBox1.PointToClient(Cursor.Position).X
+        my4 = PictureBox1.PointToClient(Cursor.Position).Y
 
-        ' The clamped pointer is written back below, so the pointer cannot leave this range while
-        ' dragging. The box sits 270 pixels left of it and 100 above it.
+        ' The pointer is measured from the board's corner. The clamped pointer is written back
+        ' below, so it cannot leave this range while dragging. The box sits 270 pixels left of it
+        ' and 100 above it.
         If mx4 < 230 Then mx4 = 230
         If mx4 > 880 Then mx4 = 880
         If my4 < 50 Then my4 = 50
         If my4 > 670 Then my4 = 670
 
         PictureBox4.Location = New Point(mx4 - 270, my4 - 100)
-        If New Point(mx4, my4) <> Cursor.Position Then Cursor.Position = New Point(mx4, my4)
+        If PictureBox1.PointToScreen(New Point(mx4, my4)) <> Cursor.Position Then Cursor.Position = PictureBox1.PointToScreen(New Point(mx4, my4))
 
     End Sub
 
@@ -510,6 +522,7 @@ Public Class Form1
         Else
             PictureBox5.Location = New Point(745, 220)
         End If
+        memg.Dispose()
 
     End Sub
 
@@ -528,14 +541,14 @@ Public Class Form1
     End Sub
     Private Sub Form2_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseMove
         If md5 = False Then Return
-        mx5 = Cursor.Position.X
-        my5 = Cursor.Position.Y
+        mx5 = PictureBox1.PointToClient(Cursor.Position).X
+        my5 = PictureBox1.PointToClient(Cursor.Position).Y
         If mx5 < 230 Then mx5 = 230
         If mx5 > 1050 Then mx5 = 1050
         If my5 < 50 Then my5 = 50
         If my5 > 670 Then my5 = 670
         PictureBox5.Location = New Point(mx5 - 270, my5 - 100)
-        If New Point(mx5, my5) <> Cursor.Position Then Cursor.Position = New Point(mx5, my5)
+        If PictureBox1.PointToScreen(New Point(mx5, my5)) <> Cursor.Position Then Cursor.Position = PictureBox1.PointToScreen(New Point(mx5, my5))
 
     End Sub
 
@@ -588,6 +601,7 @@ Public Class Form1
         Else
             PictureBox3.Location = New Point(860, 420)
         End If
+        memg.Dispose()
 
     End Sub
 
@@ -605,14 +619,14 @@ Public Class Form1
     Private Sub Form3_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseMove
         If md3 = False Then Return
 
-        mx3 = Cursor.Position.X
-        my3 = Cursor.Position.Y
+        mx3 = PictureBox1.PointToClient(Cursor.Position).X
+        my3 = PictureBox1.PointToClient(Cursor.Position).Y
         If mx3 < 230 Then mx3 = 230
         If mx3 > 1220 Then mx3 = 1220
         If my3 < 50 Then my3 = 50
         If my3 > 670 Then my3 = 670
         PictureBox3.Location = New Point(mx3 - 270, my3 - 100)
-        If New Point(mx3, my3) <> Cursor.Position Then Cursor.Position = New Point(mx3, my3)
+        If PictureBox1.PointToScreen(New Point(mx3, my3)) <> Cursor.Position Then Cursor.Position = PictureBox1.PointToScreen(New Point(mx3, my3))
 
 
     End Sub
@@ -724,6 +738,7 @@ cx2:
         ' example, a 5-cell shape that completes one row and one column adds 5 + 2 * 15 = 35.
         score = score + lineNdel * 15
         TextBox1.Text = "score = " & score
+        memg.Dispose()
     End Sub
     ''' <summary>
     ''' A slot numbered 0 has already been placed and is skipped. Any remaining shape that fits at

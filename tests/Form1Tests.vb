@@ -79,7 +79,18 @@ Public Class Form1Tests
     Public Sub DropOnFreeCellsFillsThemScoresAndMovesTheBoxAside()
         Using f = Start()
             MoveOverBoard(f)
+            ' While dragged, the box keeps 270 left of and 100 above the pointer on the board.
+            Dim box As Control = Ctl(f, "PictureBox4")
+            Mouse(box, "Down")
+            Cursor.Position = Ctl(f, "PictureBox1").PointToScreen(New Point(400, 300))
+            Mouse(box, "Move")
+            Cursor.Position = Point.Empty
+            Assert.Equal(New Point(130, 200), box.Location)
             Drop(f, 4, 14, 120, 120)
+            ' A repaint of the window keeps the game.
+            Dim board = Ctl(f, "PictureBox1").Image
+            f.Refresh()
+            Assert.Same(board, Ctl(f, "PictureBox1").Image)
             Assert.Equal("3,3 3,4 4,3 4,4", Cells(f))
             Assert.Equal("score = 4", Ctl(f, "TextBox1").Text)
             Assert.Equal(New Point(1400, 10), Ctl(f, "PictureBox4").Location)
@@ -169,7 +180,16 @@ Public Class Form1Tests
             Drop(f, 3, 9, 0, 0)
             Drop(f, 5, 9, 60, 0)
             Drop(f, 4, 9, 120, 0)
+            Assert.Equal("", Ctl(f, "TextBox2").Text)
+            ' On a full board none of the three dealt fits, so the game is over.
+            Dim wall As Integer(,) = Field(f, "brickwall")
+            For x = 1 To 10
+                For y = 1 To 10
+                    wall(x, y) = 1
+                Next
+            Next
             MoveOverBoard(f)
+            Assert.Equal("Game Over  !!!!!!", Ctl(f, "TextBox2").Text)
             Assert.Equal(3, Field(f, "brickleft"))
             For Each slot In {3, 4, 5}
                 Assert.InRange(CInt(Field(f, "pic" & slot & "no")), 1, 19)
