@@ -280,7 +280,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Form1_Mousehove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
+    Private Sub PictureBox1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
 
         bmp(1) = My.Resources.brick1
         bmp(2) = My.Resources.brick2
@@ -374,7 +374,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Form4_Mouseup(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseUp
+    Private Sub PictureBox4_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseUp
 
 
         Dim memg As Graphics = Graphics.FromImage(bmp6)
@@ -437,7 +437,7 @@ Public Class Form1
         memg.Dispose()
 
     End Sub
-    Private Sub Form4_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseDown
+    Private Sub PictureBox4_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseDown
 
         PictureBox4.BackColor = Color.Transparent
         ' Once parented to PictureBox1, Location is measured from the board's corner, which the
@@ -454,7 +454,7 @@ Public Class Form1
 
 
     End Sub
-    Private Sub Form4_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseMove
+    Private Sub PictureBox4_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseMove
         ' md4 is True only between MouseDown and MouseUp on this box, so plain hovering does not
         ' move it.
         If md4 = False Then Return
@@ -474,7 +474,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Form2_Mouseup(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseUp
+    Private Sub PictureBox5_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseUp
         md5 = False
         Cursor = Cursors.Arrow
         Dim memg As Graphics = Graphics.FromImage(bmp6)
@@ -526,7 +526,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Form2_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseDown
+    Private Sub PictureBox5_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseDown
 
         PictureBox5.BackColor = Color.Transparent
         PictureBox5.Parent = PictureBox1
@@ -539,7 +539,7 @@ Public Class Form1
         Cursor = Cursors.Hand
 
     End Sub
-    Private Sub Form2_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseMove
+    Private Sub PictureBox5_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseMove
         If md5 = False Then Return
         mx5 = PictureBox1.PointToClient(Cursor.Position).X
         my5 = PictureBox1.PointToClient(Cursor.Position).Y
@@ -552,7 +552,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Form3_Mouseup(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseUp
+    Private Sub PictureBox3_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseUp
         md3 = False
         Cursor = Cursors.Arrow
 
@@ -605,7 +605,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Form3_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseDown
+    Private Sub PictureBox3_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseDown
         PictureBox3.BackColor = Color.Transparent
         PictureBox3.Parent = PictureBox1
         md3 = True
@@ -616,7 +616,7 @@ Public Class Form1
         Cursor = Cursors.Hand
     End Sub
 
-    Private Sub Form3_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseMove
+    Private Sub PictureBox3_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseMove
         If md3 = False Then Return
 
         mx3 = PictureBox1.PointToClient(Cursor.Position).X
