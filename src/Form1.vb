@@ -66,13 +66,7 @@ Public Class Form1
     Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         If bmp6 IsNot Nothing Then Exit Sub
         PictureBox1.Location = New Point(220, 30)
-        Dim mg As Graphics = PictureBox1.CreateGraphics()
-        mg.Dispose()
 
-        bmp6 = New Bitmap(606, 606)
-        Dim memg As Graphics = Graphics.FromImage(bmp6)
-        memg.Dispose()
-        bmp6.Dispose()
         bmp1 = My.Resources.brick101
         bmp7 = My.Resources.brickrow10
         bmp8 = My.Resources.brickcol10
